@@ -44,6 +44,7 @@ Public Class swfrmWfStandard
         If ZLinkedToCase Then
             ' Set again here because a value for ZLinkedToCase from a derived form's designer
             ' is only applied after this base constructor has run.
+            txtVisitId.Text = gnCurrentCaseId.ToString
             txtVisitId.ZColumnName = "case_id"
         End If
         Return True
