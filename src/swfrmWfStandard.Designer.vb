@@ -1,4 +1,4 @@
-Imports melralin.solutions.globals.swglobals
+Imports Melralin.Solutions.globals.swglobals
 
 Partial Public Class swfrmWfStandard
     Inherits Melralin.Solutions.swfrmBase.swfrmBase
@@ -19,13 +19,13 @@ Partial Public Class swfrmWfStandard
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents txtVisitId As melralin.solutions.swWindowControls.swTextBox
+    Friend WithEvents txtVisitId As Melralin.Solutions.swWindowControls.swTextBox
 
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-        Me.txtVisitId = New melralin.solutions.swWindowControls.swTextBox()
+        Me.txtVisitId = New Melralin.Solutions.swWindowControls.swTextBox()
         CType(Me.myDataset, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '

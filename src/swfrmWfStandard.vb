@@ -1,4 +1,4 @@
-Imports melralin.solutions.globals.swglobals
+Imports Melralin.Solutions.globals.swglobals
 Imports Melralin.Solutions.swfrmBase
 
 Public Class swfrmWfStandard
